@@ -30,7 +30,7 @@ Public Class CConnections
 		m_tables = New CTablesList(Me, node)
 	End Sub
 
-	Public Overrides Sub [Export](ByVal parent As XmlNode)
+	Public Overrides Sub Export(ByVal parent As XmlNode)
 		Dim node As XmlNode = MyBase.ExportSelf(parent)
 		m_tables.Export(node)
 	End Sub

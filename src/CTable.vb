@@ -29,7 +29,7 @@ Public Class CTable
 		m_name = xml.AttributeStr(node, "Name", String.Empty)
 	End Sub
 
-	Public Overrides Sub [Export](ByVal parent As XmlNode)
+	Public Overrides Sub Export(ByVal parent As XmlNode)
 		Dim node As XmlNode = MyBase.ExportSelf(parent)
 		xml.AttributeSet(node, "Name", m_name)
 	End Sub

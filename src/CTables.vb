@@ -129,7 +129,7 @@ Public Class CTables
 		m_tables = New CTableList(Me, node)
 	End Sub
 
-	Public Overrides Sub [Export](ByVal parent As XmlNode)
+	Public Overrides Sub Export(ByVal parent As XmlNode)
 		Dim node As XmlNode = MyBase.ExportSelf(parent)
 		' Empty strings are still written as attributes, so Import reads them back unchanged.
 		xml.AttributeSet(node, "LastTableName", m_lastTableName)

@@ -5,7 +5,7 @@ Public MustInherit Class CElement
 
 	Public MustOverride ReadOnly Property TagName() As String
 	Public MustOverride Sub Import(ByVal parent As XmlNode)
-	Public MustOverride Sub [Export](ByVal parent As XmlNode)
+	Public MustOverride Sub Export(ByVal parent As XmlNode)
 
 	Public Sub New(ByVal parent As CElement)
 		m_parent = parent
