@@ -49,7 +49,7 @@ Public Class CTables
 			Return m_lastTableName
 		End Get
 		Set(ByVal value As String)
-			m_lastTableName = Value
+			m_lastTableName = value
 		End Set
 	End Property
 
@@ -59,7 +59,7 @@ Public Class CTables
 			Return m_cSharp
 		End Get
 		Set(ByVal value As String)
-			m_cSharp = Value
+			m_cSharp = value
 		End Set
 	End Property
 
@@ -69,7 +69,7 @@ Public Class CTables
 			Return m_outputFolder
 		End Get
 		Set(ByVal value As String)
-			m_outputFolder = Value
+			m_outputFolder = value
 		End Set
 	End Property
 
